@@ -1,4 +1,3 @@
-Imports System.Windows
 Imports System.IO
 
 Partial Public Class Form1
