@@ -399,6 +399,7 @@ Partial Class Form1
         Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.AllowUserToDeleteRows = False
         Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Backsight, Me.Intersight, Me.Foresight, Me.Rise, Me.Fall, Me.ReducedLevel, Me.adj, Me.adjRL, Me.Remarks})
+        Me.DataGridView1.DefaultCellStyle.Format = "0.000"
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True

@@ -5,7 +5,7 @@
 Namespace Global.System.Windows.Forms
 
     Public Class WebBrowser
-        Inherits Control
+        Inherits Panel
 
         Private page As String = ""
         Private ReadOnly view As New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Fill}
@@ -49,6 +49,7 @@ Namespace Global.System.Windows.Forms
             Dim options As Global.System.Text.RegularExpressions.RegexOptions = Global.System.Text.RegularExpressions.RegexOptions.IgnoreCase Or Global.System.Text.RegularExpressions.RegexOptions.Singleline
             Dim shown As String = Global.System.Text.RegularExpressions.Regex.Replace(html, "<style.*?</style>", "", options)
             shown = Global.System.Text.RegularExpressions.Regex.Replace(shown, "<(br|p|li|tr)\b[^>]*>", vbCrLf, options)
+            shown = Global.System.Text.RegularExpressions.Regex.Replace(shown, "<td\b[^>]*>", vbTab, options)
             shown = Global.System.Text.RegularExpressions.Regex.Replace(shown, "<[^>]*>", "", options)
             Return Net.WebUtility.HtmlDecode(shown)
         End Function
