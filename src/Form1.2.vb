@@ -169,6 +169,8 @@ Partial Public Class Form1
                                 End If
                                 Exit Sub
                             End If
+                            ' A row with a back sight is neither removed nor given a fore sight.
+                            Exit Sub
                         Else
                             Exit Sub
                         End If

@@ -40,15 +40,22 @@ Partial Public Class Form1
             ' File number 1 is fixed, so every exit path after this must call FileClose(1).
             ' Otherwise the next open fails because the number is still in use.
             FileOpen(1, OpenFileDialog1.FileName, OpenMode.Input)
+
+            ' File layout, one Input field each: the signature, six header fields, the row count,
+            ' then nine fields per row in grid column order. The signature is checked before the
+            ' book is cleared, so a file that is not a LevelBook leaves the book as it was.
+            Input(1, cc)
+            If cc <> "BELSAVEX LEVELBOOK DATA" Then
+                MessageBox.Show("Invalid LEVELBOOK file - cannot continue", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                FileClose(1)
+                Exit Sub
+            End If
+
             savedname = OpenFileDialog1.FileName
             saved = True
 
             NewBook()
 
-            ' File layout, one Input field each: the signature, six header fields, the row count,
-            ' then nine fields per row in grid column order. The signature is only checked after
-            ' the header fields have been loaded into the text boxes.
-            Input(1, cc)
             ' Input assigns through the Text property, so each read raises TextChanged and sets
             ' saved to False before the rows are loaded.
             Input(1, TextBox1.Text)
@@ -59,12 +66,6 @@ Partial Public Class Form1
             Input(1, TextBox6.Text)
 
             Input(1, obj)
-
-            If cc <> "BELSAVEX LEVELBOOK DATA" Then
-                MessageBox.Show("Invalid LEVELBOOK file - cannot continue", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                FileClose(1)
-                Exit Sub
-            End If
 
             ' obj is text and is converted to a number for this comparison and for the loop bound.
             ' A count that is not numeric raises an error and ends up at err1.
@@ -453,9 +454,11 @@ err1:
 
         createHTML()
 
-        ' Pumps pending messages so the browser control can process the new document before the
-        ' preview dialog reads it.
-        Application.DoEvents()
+        ' Pumps messages until the browser control has loaded the new document, which it does
+        ' asynchronously, before the preview dialog reads it.
+        Do
+            Application.DoEvents()
+        Loop Until WebBrowser1.ReadyState = WebBrowserReadyState.Complete
 
         WebBrowser1.ShowPrintPreviewDialog()
 
@@ -471,8 +474,10 @@ err1:
 
         createHTML()
 
-        ' Pumps pending messages so the new document can load before the print dialog uses it.
-        Application.DoEvents()
+        ' Pumps messages until the new document has loaded, before the print dialog uses it.
+        Do
+            Application.DoEvents()
+        Loop Until WebBrowser1.ReadyState = WebBrowserReadyState.Complete
 
         WebBrowser1.ShowPrintDialog()
 
@@ -513,6 +518,7 @@ err1:
 
     Private Sub PageSetupToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageSetupToolStripMenuItem1.Click
         PageSetupDialog1 = New PageSetupDialog
+        PageSetupDialog1.PageSettings = New Printing.PageSettings
         PageSetupDialog1.ShowDialog()
     End Sub
 

@@ -24,6 +24,13 @@ Namespace Global.System.Windows.Forms
             End Set
         End Property
 
+        ' The page is taken in full when it is set, so it is always loaded.
+        Public ReadOnly Property ReadyState As WebBrowserReadyState
+            Get
+                Return WebBrowserReadyState.Complete
+            End Get
+        End Property
+
         Public Sub ShowPrintPreviewDialog()
             ShowPage("Print Preview")
         End Sub

@@ -97,6 +97,23 @@ Public Class LevelBookTests
             Assert.Equal(1, w.Book.DataGridView1.RowCount)
             Assert.Equal("Enter an Intermediate Sight or Fore Sight", w.Book.ToolStripStatusLabel1.Text)
         End Using
+
+        ' An opened book ending in an intermediate sight that is then given a back sight: emptying
+        ' that sight neither deletes the row nor writes a fore sight into it.
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".lev")
+        IO.File.WriteAllLines(file, {"'BELSAVEX LEVELBOOK DATA'", "''", "''", "''", "''", "''", "''", "2",
+            "'1.500','','','','','100.000','','',''", "'','1.200','','0.300','','100.300','','',''"}.Select(Function(line) line.Replace("'", """")))
+        Using w As New Window()
+            w.Click(w.Book.ToolStripButton3, "Yes", file)
+            w.ClickCell(0, 1)
+            w.Enter(w.Book.BS, "1.000")
+            w.ClickCell(1, 1)
+            w.Enter(w.Book.Inter, "")
+            Assert.Equal(2, w.Book.DataGridView1.RowCount)
+            Assert.Equal({"", ""}, w.Column(2))
+            Assert.Equal({"100.000", "100.300"}, w.Column(5))
+        End Using
+        IO.File.Delete(file)
     End Sub
 
     <Fact>
@@ -189,13 +206,18 @@ Public Class LevelBookTests
     <Fact>
     Public Sub AFileWithoutTheHeaderIsRefusedAndAnEmptyBookIsNotSaved()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".lev")
-        IO.File.WriteAllLines(file, {"""OTHER DATA""", """""", """""", """""", """""", """""", """""", "1"})
+        IO.File.WriteAllLines(file, {"""OTHER DATA""", """other""", """""", """""", """""", """""", """""", "1"})
         Using w As New Window()
             w.Click(w.Book.ToolStripButton5, "Yes")
             w.Click(w.Book.SaveAsToolStripMenuItem, "OK")
-            w.Click(w.Book.OpenToolStripMenuItem, file, "OK")
-            Assert.Equal({"Error!: Unable to save LevelBook - contains no data.", "Open", "Error: Invalid LEVELBOOK file - cannot continue"}, w.Seen.Skip(1))
-            Assert.Equal(0, w.Book.DataGridView1.RowCount)
+            ' The refused file leaves the book in the window as it was.
+            w.Enter(w.Book.RL, "100.000")
+            w.Book.TextBox1.Text = "Site"
+            w.Click(w.Book.OpenToolStripMenuItem, "Yes", file, "OK")
+            Assert.Equal({"Error!: Unable to save LevelBook - contains no data.", "Open LevelBook: All unsaved data will be lost - Do you wish to continue?", "Open", "Error: Invalid LEVELBOOK file - cannot continue"}, w.Seen.Skip(1))
+            Assert.Equal({"100.000"}, w.Column(5))
+            Assert.Equal("Site", w.Book.TextBox1.Text)
+            Assert.EndsWith("[Unsaved]", w.Book.Text)
         End Using
         IO.File.Delete(file)
     End Sub

@@ -43,6 +43,11 @@ Public Class ReportTests
             Assert.DoesNotContain(">checked<", w.Pages(0))
             Assert.Contains(">checked<", w.Pages(1))
             Assert.Equal(w.Book.WebBrowser1.DocumentText, w.Pages(1))
+
+            ' The shortcut menu's Page Setup gets page settings to show: the dialog opens, or, with no
+            ' printer on the machine, Mono says so.
+            w.Click(w.Book.PageSetupToolStripMenuItem1, "")
+            Assert.Contains(w.Seen.Last(), {"Page Setup", "Error: No printers are installed."})
         End Using
     End Sub
 
