@@ -12,13 +12,13 @@ Partial Public Class Form1
         ' In VB a Nothing string compares equal to "", so an unset name also takes the Save As
         ' path.
         If savedname <> "" Then
-            Dim rowend As Integer
+            Dim thisrow As Integer
             Dim lenstring As Integer
             Dim [char] As String
             Dim newstring As String
             Dim iCount As Integer
-            Dim edate, etime, identifier, [type], entrance, starting, finishing, runtime As Object
-            Dim comments As String
+            Dim col0, col1, col2, col3, col4, col5, col6, col7 As Object
+            Dim col8 As String
             SaveFileDialog1.Filter =
 "LevelBook Files (*.lev*)|*.lev"
             SaveFileDialog1.FileName = ""
@@ -29,7 +29,7 @@ Partial Public Class Form1
             End If
             ' === Detail Section ===
             ' Check input data in DETAIL SECTION for speech marks and replace with apostrophes.
-            ' a) Meeting Title
+            ' a) Survey Title
             newstring = ""
             ' Text with no double quote is left as it is, without rebuilding it.
             If InStr(TextBox1.Text, Chr(34)) <> 0 Then
@@ -45,7 +45,7 @@ Partial Public Class Form1
                 ' form.
                 TextBox1.Text = newstring
             End If
-            ' b) Venue 1
+            ' b) Surveyor
             newstring = ""
             If InStr(TextBox2.Text, Chr(34)) <> 0 Then
                 lenstring = Len(TextBox2.Text)
@@ -56,7 +56,7 @@ Partial Public Class Form1
                 Next
                 TextBox2.Text = newstring
             End If
-            ' c) Venue 2
+            ' c) Assistant
             newstring = ""
             If InStr(TextBox3.Text, Chr(34)) <> 0 Then
                 lenstring = Len(TextBox3.Text)
@@ -67,7 +67,7 @@ Partial Public Class Form1
                 Next
                 TextBox3.Text = newstring
             End If
-            ' d) Surface
+            ' d) Date
             newstring = ""
             If InStr(TextBox4.Text, Chr(34)) <> 0 Then
                 lenstring = Len(TextBox4.Text)
@@ -78,7 +78,7 @@ Partial Public Class Form1
                 Next
                 TextBox4.Text = newstring
             End If
-            ' e) Timing Type
+            ' e) Location
             newstring = ""
             If InStr(TextBox5.Text, Chr(34)) <> 0 Then
                 lenstring = Len(TextBox5.Text)
@@ -89,8 +89,7 @@ Partial Public Class Form1
                 Next
                 TextBox5.Text = newstring
             End If
-            ' f) Start Time - No need to check
-            ' Finish Time - No need to check
+            ' f) Comments
             newstring = ""
             If InStr(TextBox6.Text, Chr(34)) <> 0 Then
                 lenstring = Len(TextBox6.Text)
@@ -101,10 +100,10 @@ Partial Public Class Form1
                 Next
                 TextBox6.Text = newstring
             End If
-            ' === Lap Section ===
-            ' Event Date, Time and Runtime have to be stored as text to allow future manipulation
-            ' in other programs - speech marks will be doubled to '' and need to be replaced with
-            ' single quotes on input. For all other tests null/empty fields will just be left blank.
+            ' === Readings ===
+            ' The readings are stored as text to allow future manipulation in other programs - speech
+            ' marks in the remarks are doubled to '' and need to be replaced with single quotes on
+            ' input. Empty cells are left blank.
             FileOpen(1, savedname, OpenMode.Output)
             ' The file layout is fixed: this header, six detail lines, the row count, then one
             ' line of nine fields per row.
@@ -117,76 +116,76 @@ Partial Public Class Form1
             WriteLine(1, TextBox6.Text)
             ' The row count comes before the rows so the number of row lines is known in advance.
             WriteLine(1, DataGridView1.RowCount)
-            For rowend = 0 To DataGridView1.RowCount - 1
+            For thisrow = 0 To DataGridView1.RowCount - 1
                 ' Write out each row in datagridview to .lev file.
-                ' Write row a) Event Date
-                If DataGridView1.Rows(rowend).Cells(0).Value IsNot Nothing Then
+                ' Write row a) Back Sight
+                If DataGridView1.Rows(thisrow).Cells(0).Value IsNot Nothing Then
                     ' Val reads only the leading number in the cell, so text with no leading
                     ' number is saved as 0.000. The format gives three decimals, so 3.14159 is
                     ' saved as 3.142 and 0.5 as 0.500.
-                    edate = Format(Val(DataGridView1.Rows(rowend).Cells(0).Value), "#######0.000")
+                    col0 = Format(Val(DataGridView1.Rows(thisrow).Cells(0).Value), "#######0.000")
                 Else
                     ' An empty cell is written as an empty field, so each row keeps all nine
                     ' fields.
-                    edate = ""
+                    col0 = ""
                 End If
-                ' Write row b) Event Time
-                If DataGridView1.Rows(rowend).Cells(1).Value IsNot Nothing Then
-                    etime = Format(Val(DataGridView1.Rows(rowend).Cells(1).Value), "#######0.000")
+                ' Write row b) Intermediate
+                If DataGridView1.Rows(thisrow).Cells(1).Value IsNot Nothing Then
+                    col1 = Format(Val(DataGridView1.Rows(thisrow).Cells(1).Value), "#######0.000")
                 Else
-                    etime = ""
+                    col1 = ""
                 End If
-                ' Write row c) Identifier
-                If DataGridView1.Rows(rowend).Cells(2).Value IsNot Nothing Then
-                    identifier = Format(Val(DataGridView1.Rows(rowend).Cells(2).Value), "#######0.000")
+                ' Write row c) Fore Sight
+                If DataGridView1.Rows(thisrow).Cells(2).Value IsNot Nothing Then
+                    col2 = Format(Val(DataGridView1.Rows(thisrow).Cells(2).Value), "#######0.000")
                 Else
-                    identifier = ""
+                    col2 = ""
                 End If
-                ' Write row d) Type
-                If DataGridView1.Rows(rowend).Cells(3).Value IsNot Nothing Then
-                    [type] = Format(Val(DataGridView1.Rows(rowend).Cells(3).Value), "#######0.000")
+                ' Write row d) Rise
+                If DataGridView1.Rows(thisrow).Cells(3).Value IsNot Nothing Then
+                    col3 = Format(Val(DataGridView1.Rows(thisrow).Cells(3).Value), "#######0.000")
                 Else
-                    [type] = ""
+                    col3 = ""
                 End If
-                ' Write row e) Entrance
-                If DataGridView1.Rows(rowend).Cells(4).Value IsNot Nothing Then
-                    entrance = Format(Val(DataGridView1.Rows(rowend).Cells(4).Value), "#######0.000")
+                ' Write row e) Fall
+                If DataGridView1.Rows(thisrow).Cells(4).Value IsNot Nothing Then
+                    col4 = Format(Val(DataGridView1.Rows(thisrow).Cells(4).Value), "#######0.000")
                 Else
-                    entrance = ""
+                    col4 = ""
                 End If
-                ' Write row f) Starting
-                If DataGridView1.Rows(rowend).Cells(5).Value IsNot Nothing Then
-                    starting = Format(Val(DataGridView1.Rows(rowend).Cells(5).Value), "#######0.000")
+                ' Write row f) Reduced Level
+                If DataGridView1.Rows(thisrow).Cells(5).Value IsNot Nothing Then
+                    col5 = Format(Val(DataGridView1.Rows(thisrow).Cells(5).Value), "#######0.000")
                 Else
-                    starting = ""
+                    col5 = ""
                 End If
-                ' Write row g) Finishing
-                If DataGridView1.Rows(rowend).Cells(6).Value IsNot Nothing Then
-                    finishing = Format(Val(DataGridView1.Rows(rowend).Cells(6).Value), "#######0.000")
+                ' Write row g) Adj
+                If DataGridView1.Rows(thisrow).Cells(6).Value IsNot Nothing Then
+                    col6 = Format(Val(DataGridView1.Rows(thisrow).Cells(6).Value), "#######0.000")
                 Else
-                    finishing = ""
+                    col6 = ""
                 End If
-                ' Write row h) Runtime
-                If DataGridView1.Rows(rowend).Cells(7).Value IsNot Nothing Then
-                    runtime = Format(Val(DataGridView1.Rows(rowend).Cells(7).Value), "#######0.000")
+                ' Write row h) Adj RL
+                If DataGridView1.Rows(thisrow).Cells(7).Value IsNot Nothing Then
+                    col7 = Format(Val(DataGridView1.Rows(thisrow).Cells(7).Value), "#######0.000")
                 Else
-                    runtime = ""
+                    col7 = ""
                 End If
-                ' Write row i) Notes & check for speech marks - convert to '' to allow save.
-                comments = CStr(DataGridView1.Rows(rowend).Cells(8).Value)
+                ' Write row i) Remarks & check for speech marks - convert to '' to allow save.
+                col8 = CStr(DataGridView1.Rows(thisrow).Cells(8).Value)
                 newstring = ""
-                If InStr(comments, Chr(34)) <> 0 Then
-                    lenstring = Len(comments)
+                If InStr(col8, Chr(34)) <> 0 Then
+                    lenstring = Len(col8)
                     For iCount = 1 To lenstring
-                        [char] = Mid(comments, iCount, 1)
+                        [char] = Mid(col8, iCount, 1)
                         If [char] = Chr(34) Then [char] = "''"
                         newstring = newstring & [char]
                     Next
-                    comments = newstring
+                    col8 = newstring
                 End If
                 ' WriteLine puts each string inside double quotes and separates fields with
-                ' commas. That is why quotes in the notes are replaced first.
-                WriteLine(1, edate, etime, identifier, [type], entrance, starting, finishing, runtime, comments)
+                ' commas. That is why quotes in the remarks are replaced first.
+                WriteLine(1, col0, col1, col2, col3, col4, col5, col6, col7, col8)
             Next
             ' Close the .lev file, set saved and create HTML.
             FileClose(1)
