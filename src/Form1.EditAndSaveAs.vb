@@ -250,12 +250,12 @@ Partial Public Class Form1
             FS.Focus()
 
         ElseIf col = 3 Then
-            'Distance
+            'Rise
             Panel1.BackColor = Color.Silver
             ToolStripStatusLabel1.Text = "Invalid Selection"
             Exit Sub
         ElseIf col = 4 Then
-            'Rise
+            'Fall
             Panel1.BackColor = Color.Silver
             ToolStripStatusLabel1.Text = "Invalid Selection"
             Exit Sub
@@ -286,11 +286,11 @@ Partial Public Class Form1
                 ToolStripStatusLabel1.Text = "Invalid Selection"
             End If
         ElseIf col = 6 Then
-            'Grad
+            'Adj
             Panel1.BackColor = Color.Silver
             ToolStripStatusLabel1.Text = "Invalid Selection"
         ElseIf col = 7 Then
-            'FL
+            'Adj RL
             If row = Me.DataGridView1.RowCount - 1 Then
                 'Edit RL
                 status = "EDIT"
@@ -431,12 +431,12 @@ Partial Public Class Form1
             ' File layout: a header line, the six survey fields in this fixed order, the row
             ' count, then one line per grid row.
             WriteLine(1, "BELSAVEX LEVELBOOK DATA")
-            WriteLine(1, TextBox1.Text) 'Survey Name
-            WriteLine(1, TextBox2.Text) 'Client
-            WriteLine(1, TextBox3.Text) 'Job No
+            WriteLine(1, TextBox1.Text) 'Survey Title
+            WriteLine(1, TextBox2.Text) 'Surveyor
+            WriteLine(1, TextBox3.Text) 'Assistant
             WriteLine(1, TextBox4.Text) 'Date
-            WriteLine(1, TextBox5.Text) 'AHD
-            WriteLine(1, TextBox6.Text) 'Location
+            WriteLine(1, TextBox5.Text) 'Location
+            WriteLine(1, TextBox6.Text) 'Comments
             WriteLine(1, DataGridView1.RowCount)
             ' Each row line has nine fields. The eight numeric columns are reformatted to three
             ' decimals, and an empty cell is written as "".
