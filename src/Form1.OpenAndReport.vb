@@ -10,13 +10,13 @@ Partial Public Class Form1
 
     Private Sub OpenLevelBook()
 
-        Dim a As String
+        Dim field As String
         Dim i As Integer = 0
-        Dim obj, bs3 As String
-        Dim cc As String = Nothing
-        obj = Nothing
-        a = Nothing
-        bs3 = Nothing
+        Dim rowcount, remark As String
+        Dim signature As String = Nothing
+        rowcount = Nothing
+        field = Nothing
+        remark = Nothing
         ' Any runtime error below, including reading past the end of a short file, jumps to err1.
         ' That handler reports the failure and releases file number 1.
         On Error GoTo err1
@@ -44,8 +44,8 @@ Partial Public Class Form1
             ' File layout, one Input field each: the signature, six header fields, the row count,
             ' then nine fields per row in grid column order. The signature is checked before the
             ' book is cleared, so a file that is not a LevelBook leaves the book as it was.
-            Input(1, cc)
-            If cc <> "BELSAVEX LEVELBOOK DATA" Then
+            Input(1, signature)
+            If signature <> "BELSAVEX LEVELBOOK DATA" Then
                 MessageBox.Show("Invalid LEVELBOOK file - cannot continue", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 FileClose(1)
                 Exit Sub
@@ -65,11 +65,11 @@ Partial Public Class Form1
             Input(1, TextBox5.Text)
             Input(1, TextBox6.Text)
 
-            Input(1, obj)
+            Input(1, rowcount)
 
-            ' obj is text and is converted to a number for this comparison and for the loop bound.
+            ' rowcount is text, converted to a number for this comparison and for the loop bound.
             ' A count that is not numeric raises an error and ends up at err1.
-            If obj = 0 Then
+            If rowcount = 0 Then
                 MessageBox.Show("LEVELBOOK file contains no data - cannot continue", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 FileClose(1)
                 Exit Sub
@@ -78,74 +78,74 @@ Partial Public Class Form1
 
             ' Rows(i) addresses the row just added, which holds only while the grid has no data
             ' rows when the loop begins.
-            For i = 0 To obj - 1
+            For i = 0 To rowcount - 1
                 DataGridView1.Rows.Add()
 
-                Input(1, a)
+                Input(1, field)
                 ' Empty fields are stored as Nothing rather than "", so the report leaves the cell
                 ' blank instead of printing 0.000 from Val("").
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(0).Value = a
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(0).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(0).Value = Nothing
                 End If
 
-                Input(1, a)
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(1).Value = a
+                Input(1, field)
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(1).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(1).Value = Nothing
                 End If
 
 
-                Input(1, a)
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(2).Value = a
+                Input(1, field)
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(2).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(2).Value = Nothing
                 End If
 
 
-                Input(1, a)
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(3).Value = a
+                Input(1, field)
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(3).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(3).Value = Nothing
                 End If
 
-                Input(1, a)
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(4).Value = a
+                Input(1, field)
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(4).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(4).Value = Nothing
                 End If
 
 
-                Input(1, a)
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(5).Value = a
+                Input(1, field)
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(5).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(5).Value = Nothing
                 End If
 
-                Input(1, a)
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(6).Value = a
+                Input(1, field)
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(6).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(6).Value = Nothing
                 End If
 
-                Input(1, a)
-                If a <> "" Then
-                    DataGridView1.Rows(i).Cells(7).Value = a
+                Input(1, field)
+                If field <> "" Then
+                    DataGridView1.Rows(i).Cells(7).Value = field
                 Else
                     DataGridView1.Rows(i).Cells(7).Value = Nothing
                 End If
 
                 ' The remarks field is stored as read, empty or not. The report HTML-encodes it
                 ' rather than formatting it as a number.
-                Input(1, bs3)
-                DataGridView1.Rows(i).Cells(8).Value = bs3
+                Input(1, remark)
+                DataGridView1.Rows(i).Cells(8).Value = remark
 
             Next i
 
