@@ -337,9 +337,9 @@ Partial Public Class Form1
 
 
     Private Sub SaveLevelBookAs()
-        ' Any error in the save, including opening or writing the file, jumps to F. F reports the
-        ' failure and closes file number 1.
-        On Error GoTo F
+        ' Any error in the save, including opening or writing the file, jumps to ErrorHandler,
+        ' which reports the failure and closes file number 1.
+        On Error GoTo ErrorHandler
 
         Dim col0, col1, col2, col3, col4, col5, col6, col7
         Dim col8 As String
@@ -496,7 +496,7 @@ Partial Public Class Form1
         End If
 
         Exit Sub
-F: MessageBox.Show("Unable to save LevelBook - Please try again.", "Error!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+ErrorHandler: MessageBox.Show("Unable to save LevelBook - Please try again.", "Error!", MessageBoxButtons.OK, MessageBoxIcon.Error)
         FileClose(1)
     End Sub
 
