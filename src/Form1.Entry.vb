@@ -25,9 +25,7 @@ Partial Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim y As Integer = 0
         Dim x As Integer = 0
-        Dim z As Integer = 0
         Dim i As Integer
-        Dim j As Integer
         ' INPUT is sequential entry driven by state (RL, BS, IFS). Otherwise the button writes
         ' into the grid cell at row and col and reruns the whole reduction.
         If status = "INPUT" Then 'values
@@ -459,7 +457,6 @@ Partial Public Class Form1
 
     Private Sub recalculate()
 
-        Dim j As Integer
         Dim x As Integer = 0
         ' These locals shadow the form fields, so a recalculation leaves the entry-state values
         ' untouched.
