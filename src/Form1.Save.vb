@@ -172,7 +172,7 @@ Partial Public Class Form1
                     col7 = ""
                 End If
                 ' Write row i) Remarks & check for speech marks - convert to '' to allow save.
-                col8 = CStr(DataGridView1.Rows(thisrow).Cells(8).Value)
+                col8 = DataGridView1.Rows(thisrow).Cells(8).Value
                 newstring = ""
                 If InStr(col8, Chr(34)) <> 0 Then
                     lenstring = Len(col8)
