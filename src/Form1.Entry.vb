@@ -589,7 +589,7 @@ Partial Public Class Form1
                 End If
             End If
         Else 'numeric
-            dp = InStr(BS.Text, ".") 'look for DP, force 2dp
+            dp = InStr(BS.Text, ".") 'look for DP, force 3dp
             If dp <> 0 Then
                 If BS.SelectionStart < InStr(BS.Text, ".") Then
                     ' Up to six characters before the point, counting a minus sign. With "123456."
@@ -630,7 +630,7 @@ Partial Public Class Form1
                 End If
             End If
         Else 'numeric
-            dp = InStr(Inter.Text, ".") 'look for DP, force 2dp
+            dp = InStr(Inter.Text, ".") 'look for DP, force 3dp
             If dp <> 0 Then
                 If Inter.SelectionStart < InStr(Inter.Text, ".") Then
                     If InStr(Inter.Text, ".") > 6 Then e.Handled = True
