@@ -130,7 +130,7 @@ Partial Public Class Form1
                     FS.Focus()
 
                 Else
-                    If FS.Text = "" Then ' No Fore sight created Delete Row if current shows if CURRENT row
+                    If FS.Text = "" Then ' No fore sight: offer to delete the current row
                         ' An empty fore sight with no intermediate sight only acts when add_as_new
                         ' is False; otherwise the click does nothing.
                         If add_as_new = False Then
